@@ -11,7 +11,7 @@ Public Class 新打卡系統
     Dim DTP1 As String
     Dim 有無資料判別 As String = ""
     Private Sub 新打卡系統_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ConString = "Data Source=sql.example,12711;Initial Catalog=TORRIDOR-AM-SYS;Persist Security Info=True;User ID=<db-user>;Password=<db-password>;Max pool size = 200;Connection Timeout=0"
+        ConString = Configuration.ConfigurationManager.ConnectionStrings("ConString").ConnectionString
         ' There is no control box, so Button2 is the only way to close the form.
         FormBorderStyle = FormBorderStyle.SizableToolWindow
         ControlBox = False
