@@ -170,21 +170,24 @@ Module SqlServerStandIn
     End Sub
 
     'Columns declared INT go as INTN, DATE or TIME as DATETIMN, the rest as NVARCHAR.
+    Private Function TdsType(declared As String) As Byte
+        declared = declared.ToUpperInvariant()
+        Return If(declared.Contains("INT"), &H26, If(declared.Contains("DATE") OrElse declared.Contains("TIME"), &H6F, &HE7))
+    End Function
+
     Private Function WriteResultSet(reply As BinaryWriter, reader As SqliteDataReader) As Integer
-        Dim kinds = Enumerable.Range(0, reader.FieldCount).Select(Function(i) reader.GetDataTypeName(i).ToUpperInvariant()).ToArray()
+        Dim types = Enumerable.Range(0, reader.FieldCount).Select(Function(i) TdsType(reader.GetDataTypeName(i))).ToArray()
         reply.Write(CByte(&H81))
-        reply.Write(CUShort(kinds.Length))
-        For i = 0 To kinds.Length - 1
+        reply.Write(CUShort(types.Length))
+        For i = 0 To types.Length - 1
             reply.Write(0)
             reply.Write(CUShort(1)) 'nullable
-            If kinds(i).Contains("INT") Then
-                reply.Write(New Byte() {&H26, 8})
-            ElseIf kinds(i).Contains("DATE") OrElse kinds(i).Contains("TIME") Then
-                reply.Write(New Byte() {&H6F, 8})
-            Else
-                reply.Write(CByte(&HE7))
+            reply.Write(types(i))
+            If types(i) = &HE7 Then
                 reply.Write(CUShort(8000))
                 reply.Write(Collation)
+            Else
+                reply.Write(CByte(8))
             End If
             reply.Write(CByte(reader.GetName(i).Length))
             reply.Write(reader.GetName(i).ToCharArray())
@@ -192,20 +195,18 @@ Module SqlServerStandIn
         Dim rows = 0
         Do While reader.Read()
             reply.Write(CByte(&HD1))
-            For i = 0 To kinds.Length - 1
+            For i = 0 To types.Length - 1
                 Dim value = reader.GetValue(i)
-                If kinds(i).Contains("INT") Then
-                    If IsDBNull(value) Then reply.Write(CByte(0)) : Continue For
+                If IsDBNull(value) Then
+                    If types(i) = &HE7 Then reply.Write(CUShort(&HFFFF)) Else reply.Write(CByte(0))
+                ElseIf types(i) = &H26 Then
                     reply.Write(CByte(8))
                     reply.Write(If(TypeOf value Is String, CLng(Val(value)), Convert.ToInt64(value)))
-                ElseIf kinds(i).Contains("DATE") OrElse kinds(i).Contains("TIME") Then
-                    If IsDBNull(value) Then reply.Write(CByte(0)) : Continue For
+                ElseIf types(i) = &H6F Then
                     Dim time = Convert.ToDateTime(value, Globalization.CultureInfo.InvariantCulture)
                     reply.Write(CByte(8))
                     reply.Write((time.Date - #1/1/1900#).Days)
                     reply.Write(CUInt(Math.Round(time.TimeOfDay.TotalMilliseconds * 0.3)))
-                ElseIf IsDBNull(value) Then
-                    reply.Write(CUShort(&HFFFF))
                 Else
                     Dim text = Encoding.Unicode.GetBytes(Convert.ToString(value, Globalization.CultureInfo.InvariantCulture))
                     reply.Write(CUShort(text.Length))
