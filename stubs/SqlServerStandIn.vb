@@ -58,9 +58,9 @@ Module SqlServerStandIn
                         packetSize = BitConverter.ToInt32(message, 8)
                         Dim given = message.Skip(BitConverter.ToUInt16(message, 44)).Take(BitConverter.ToUInt16(message, 46) * 2).
                             Select(Function(b) CByte((((b Xor &HA5) << 4) Or ((b Xor &HA5) >> 4)) And &HFF)).ToArray()
-                        If UnicodeAt(message, 40) <> User OrElse Encoding.Unicode.GetString(given) <> Password Then
-                            WriteError(reply, 18456, 14, "Login failed for user '" & UnicodeAt(message, 40) & "'.")
-                            WriteDone(reply, &HFD, 2, 0)
+                        Dim userName = UnicodeAt(message, 40)
+                        If userName <> User OrElse Encoding.Unicode.GetString(given) <> Password Then
+                            WriteError(reply, &HFD, 18456, 14, "Login failed for user '" & userName & "'.")
                             Send(stream, reply, packetSize)
                             Return
                         End If
@@ -75,8 +75,7 @@ Module SqlServerStandIn
                         Dim reader As New BinaryReader(New MemoryStream(message), Encoding.Unicode)
                         reader.BaseStream.Position = BitConverter.ToInt32(message, 0)
                         If reader.ReadUInt16() <> &HFFFF OrElse reader.ReadUInt16() <> 10 Then
-                            WriteError(reply, 2812, 16, "Only sp_executesql is served.")
-                            WriteDone(reply, &HFE, 2, 0)
+                            WriteError(reply, &HFE, 2812, 16, "Only sp_executesql is served.")
                         Else
                             reader.ReadUInt16() 'option flags
                             Dim parameters As New List(Of SqliteParameter)
@@ -86,8 +85,7 @@ Module SqlServerStandIn
                             Run(reply, CStr(parameters(0).Value), parameters.Skip(2).ToList(), True)
                         End If
                     Case Else
-                        WriteError(reply, 50000, 16, "The stand-in does not serve TDS packets of type " & type & ".")
-                        WriteDone(reply, &HFD, 2, 0)
+                        WriteError(reply, &HFD, 50000, 16, "The stand-in does not serve TDS packets of type " & type & ".")
                 End Select
                 Send(stream, reply, packetSize)
             Loop
@@ -149,6 +147,7 @@ Module SqlServerStandIn
     'Runs the statements and writes their result sets and row counts, or the error as SQL Server would.
     Private Sub Run(reply As BinaryWriter, sql As String, parameters As List(Of SqliteParameter), rpc As Boolean)
         Dim done As Byte = If(rpc, &HFF, &HFD)
+        Dim final As Byte = If(rpc, &HFE, &HFD)
         Try
             SyncLock Database
                 Using command = Database.CreateCommand()
@@ -162,10 +161,9 @@ Module SqlServerStandIn
                     End Using
                 End Using
             End SyncLock
-            WriteDone(reply, If(rpc, &HFE, &HFD), 0, 0)
+            WriteDone(reply, final, 0, 0)
         Catch ex As Exception When TypeOf ex Is SqliteException OrElse TypeOf ex Is FormatException
-            WriteError(reply, 50000, 16, ex.Message)
-            WriteDone(reply, If(rpc, &HFE, &HFD), 2, 0)
+            WriteError(reply, final, 50000, 16, ex.Message)
         End Try
     End Sub
 
@@ -231,7 +229,8 @@ Module SqlServerStandIn
         reply.Write(count)
     End Sub
 
-    Private Sub WriteError(reply As BinaryWriter, number As Integer, severity As Byte, text As String)
+    'An ERROR token, then the DONE (or DONEPROC) token that ends the reply with its error bit set.
+    Private Sub WriteError(reply As BinaryWriter, done As Byte, number As Integer, severity As Byte, text As String)
         Dim body As New BinaryWriter(New MemoryStream(), Encoding.Unicode)
         body.Write(number)
         body.Write(CByte(1))
@@ -240,5 +239,6 @@ Module SqlServerStandIn
         body.Write(text.ToCharArray())
         body.Write(New Byte() {0, 0, 0, 0, 0, 0})
         WriteToken(reply, &HAA, CType(body.BaseStream, MemoryStream).ToArray())
+        WriteDone(reply, done, 2, 0)
     End Sub
 End Module
