@@ -98,6 +98,8 @@ Public Class 新打卡系統
                     TextBox2.Text = ""
                     TextBox2.Focus()
                     conn.Close()
+                    ' A card that matches no user records no punch.
+                    Exit Sub
                 End If
                 Timer1.Enabled = False
                 ' Timer1 is stopped here so that Button1_Click can restart it, giving a full five

@@ -56,11 +56,11 @@ Public Class CardTests
                 Assert.Equal(typed, form.TextBox2.Text)
                 Assert.Equal("", form.Label20.Text)
             Next
-            Assert.Equal(0, Query("SELECT ID FROM ras_AttRecord").Rows.Count)
             form.TextBox2.Text = ""
             Swipe(form, "9999999999")
             Assert.Equal("", form.TextBox2.Text)
             Assert.Equal("", form.Label16.Text)
+            Assert.Equal(0, Query("SELECT ID FROM ras_AttRecord").Rows.Count)
         End Using
     End Sub
 
