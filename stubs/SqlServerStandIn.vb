@@ -79,10 +79,14 @@ Module SqlServerStandIn
                         Else
                             reader.ReadUInt16() 'option flags
                             Dim parameters As New List(Of SqliteParameter)
-                            Do While reader.BaseStream.Position < message.Length
-                                parameters.Add(ReadParameter(reader))
-                            Loop
-                            Run(reply, CStr(parameters(0).Value), parameters.Skip(2).ToList(), True)
+                            Try
+                                Do While reader.BaseStream.Position < message.Length
+                                    parameters.Add(ReadParameter(reader))
+                                Loop
+                                Run(reply, CStr(parameters(0).Value), parameters.Skip(2).ToList(), True)
+                            Catch ex As NotSupportedException
+                                WriteError(reply, &HFE, 50000, 16, ex.Message)
+                            End Try
                         End If
                     Case Else
                         WriteError(reply, &HFD, 50000, 16, "The stand-in does not serve TDS packets of type " & type & ".")
