@@ -1,4 +1,4 @@
-'The card and punch jobs, with the SQL Server stand-in running (test.sh starts it).
+'Swiping cards and recording punches, with the SQL Server stand-in running (test.sh starts it).
 Public Class CardTests
 
     'Runs SQL through SqlClient at the program's own connection string, values as @p0, @p1, …
